@@ -12,9 +12,11 @@ Module Shell
         End If
         Dim server As String = "HKEY_CLASSES_ROOT\CLSID\" & clsid & "\InprocServer32"
         Dim handler As Object = Reflection.Assembly.LoadFrom(Microsoft.Win32.Registry.GetValue(server, "CodeBase", "")).CreateInstance(Microsoft.Win32.Registry.GetValue(server, "Class", ""))
-        Dim data As New DropData(args.Skip(1).ToArray())
+        ' The shell hands on full paths.
+        Dim paths As String() = args.Select(AddressOf IO.Path.GetFullPath).ToArray()
+        Dim data As New DropData(paths.Skip(1).ToArray())
         Dim effect As DragDropEffects = DragDropEffects.None
-        CType(handler, IPersistFile).Load(args(0), 0)
+        CType(handler, IPersistFile).Load(paths(0), 0)
         handler.DragEnter(data, 0UI, New Point(), effect)
         handler.Drop(data, 0UI, New Point(), effect)
         Console.WriteLine(effect.ToString())
