@@ -30,6 +30,10 @@ Public Class DropTests
         Return names.Select(Function(name) Path.Combine(Folder, name)).ToArray()
     End Function
 
+    Private Function NamesIn(Optional ByVal folderName As String = "") As IEnumerable(Of String)
+        Return Directory.GetFileSystemEntries(Path.Combine(Folder, folderName)).Select(Function(name) Path.GetFileName(name)).OrderBy(Function(name) name)
+    End Function
+
     <Fact>
     Public Sub DropMovesTheTargetAndFilesIntoTheNextFreeFolderAndNamesIt()
         Directory.CreateDirectory(Path.Combine(Folder, "Folder 1"))
@@ -37,10 +41,9 @@ Public Class DropTests
 
         Assert.Equal(DragDropEffects.Move, DropOnto(files(0), files.Skip(1).ToArray(), "Holiday"))
 
-        Assert.False(Directory.Exists(Path.Combine(Folder, "Folder 2")))
-        Assert.Empty(Directory.GetFileSystemEntries(Path.Combine(Folder, "Folder 1")))
-        Assert.Equal({"a.txt", "b c.txt", "target.txt"}, Directory.GetFiles(Path.Combine(Folder, "Holiday")).Select(Function(name) Path.GetFileName(name)).OrderBy(Function(name) name))
-        Assert.Equal({"Folder 1", "Holiday"}, Directory.GetFileSystemEntries(Folder).Select(Function(name) Path.GetFileName(name)).OrderBy(Function(name) name))
+        Assert.Empty(NamesIn("Folder 1"))
+        Assert.Equal({"a.txt", "b c.txt", "target.txt"}, NamesIn("Holiday"))
+        Assert.Equal({"Folder 1", "Holiday"}, NamesIn())
     End Sub
 
     <Fact>
@@ -48,10 +51,10 @@ Public Class DropTests
         Dim files As String() = MakeFiles("one.txt", "two.txt", "three.txt")
 
         DropOnto(files(0), {files(1)}, "")
-        Assert.Equal({"one.txt", "two.txt"}, Directory.GetFiles(Path.Combine(Folder, "Folder 1")).Select(Function(name) Path.GetFileName(name)).OrderBy(Function(name) name))
+        Assert.Equal({"one.txt", "two.txt"}, NamesIn("Folder 1"))
 
         DropOnto(files(2), {}, "Folder 1", "Folder 1", "Named")
-        Assert.Equal({"Folder 1", "Named"}, Directory.GetDirectories(Folder).Select(Function(name) Path.GetFileName(name)).OrderBy(Function(name) name))
-        Assert.True(File.Exists(Path.Combine(Folder, "Named", "three.txt")))
+        Assert.Equal({"Folder 1", "Named"}, NamesIn())
+        Assert.Equal({"three.txt"}, NamesIn("Named"))
     End Sub
 End Class
