@@ -47,6 +47,19 @@ Public Class DropTests
     End Sub
 
     <Fact>
+    Public Sub AFolderIsMovedWholeAndAnItemWhoseNameIsTakenStaysWhereItIs()
+        Directory.CreateDirectory(Path.Combine(Folder, "other"))
+        Directory.CreateDirectory(Path.Combine(Folder, "pics"))
+        Dim files As String() = MakeFiles("target.txt", Path.Combine("other", "target.txt"), Path.Combine("pics", "p.png"), "b.txt")
+
+        DropOnto(files(0), {files(1), Path.GetDirectoryName(files(2)), files(3)}, "Named")
+
+        Assert.Equal({"b.txt", "pics", "target.txt"}, NamesIn("Named"))
+        Assert.Equal({"p.png"}, NamesIn(Path.Combine("Named", "pics")))
+        Assert.Equal({"target.txt"}, NamesIn("other"))
+    End Sub
+
+    <Fact>
     Public Sub AnEmptyNameKeepsTheNumberAndATakenNameIsAskedForAgain()
         Dim files As String() = MakeFiles("one.txt", "two.txt", "three.txt")
 

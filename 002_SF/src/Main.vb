@@ -110,10 +110,16 @@ Imports System.IO.FileAttributes, System.Drawing
             SinglyStr = TargetParent & "Folder " & iAppend & "\"
         Loop While My.Computer.FileSystem.DirectoryExists(SinglyStr)
         My.Computer.FileSystem.CreateDirectory(SinglyStr)
-        ' Files keep their own names inside the new folder.
+        ' Files and folders keep their own names inside the new folder; an item whose name is
+        ' already taken there stays where it is.
         My.Computer.FileSystem.MoveFile(TargetFile, SinglyStr + Path.GetFileName(TargetFile))
         For Each lpThingName In aryFiles
-            My.Computer.FileSystem.MoveFile(lpThingName, SinglyStr + Path.GetFileName(lpThingName))
+            If My.Computer.FileSystem.FileExists(SinglyStr + Path.GetFileName(lpThingName)) Or My.Computer.FileSystem.DirectoryExists(SinglyStr + Path.GetFileName(lpThingName)) Then Continue For
+            If My.Computer.FileSystem.DirectoryExists(lpThingName) Then
+                My.Computer.FileSystem.MoveDirectory(lpThingName, SinglyStr + Path.GetFileName(lpThingName))
+            Else
+                My.Computer.FileSystem.MoveFile(lpThingName, SinglyStr + Path.GetFileName(lpThingName))
+            End If
         Next
         ' An empty answer, including Cancel, keeps the numbered name.
         lpThingName = InputBox("Name Folder:", "Smart Folders")
