@@ -7,7 +7,7 @@ Imports System.IO.FileAttributes, System.Drawing
 <Guid("00000000-1111-2222-3333-444444444444"), ComVisible(True)> Public Class Main
     Implements IDropTarget, IPersistFile
 
-#Region "Shell Extention Memebers"
+#Region "Shell Extension Members"
     Private TargetFile As String
 
 #Region "IDropTarget Interface"
@@ -67,8 +67,8 @@ Imports System.IO.FileAttributes, System.Drawing
         Dim aryFiles() As String
         Dim medium As STGMEDIUM
         Dim fmtetc As New FORMATETC
-        Dim lpThingName As String
-        Dim SinglyStr As String
+        Dim ItemName As String
+        Dim NewFolder As String
         Dim TargetParent As String
         ' Format 15 is the standard HDROP file list that DragQueryFile reads.
         fmtetc.cfFormat = 15
@@ -107,31 +107,31 @@ Imports System.IO.FileAttributes, System.Drawing
         ' "Folder 2" exist, it uses "Folder 3".
         Do
             iAppend = iAppend + 1
-            SinglyStr = TargetParent & "Folder " & iAppend & "\"
-        Loop While My.Computer.FileSystem.DirectoryExists(SinglyStr)
-        My.Computer.FileSystem.CreateDirectory(SinglyStr)
+            NewFolder = TargetParent & "Folder " & iAppend & "\"
+        Loop While My.Computer.FileSystem.DirectoryExists(NewFolder)
+        My.Computer.FileSystem.CreateDirectory(NewFolder)
         ' Files and folders keep their own names inside the new folder; an item whose name is
         ' already taken there stays where it is.
-        My.Computer.FileSystem.MoveFile(TargetFile, SinglyStr + Path.GetFileName(TargetFile))
-        For Each lpThingName In aryFiles
-            If My.Computer.FileSystem.FileExists(SinglyStr + Path.GetFileName(lpThingName)) Or My.Computer.FileSystem.DirectoryExists(SinglyStr + Path.GetFileName(lpThingName)) Then Continue For
-            If My.Computer.FileSystem.DirectoryExists(lpThingName) Then
-                My.Computer.FileSystem.MoveDirectory(lpThingName, SinglyStr + Path.GetFileName(lpThingName))
+        My.Computer.FileSystem.MoveFile(TargetFile, NewFolder + Path.GetFileName(TargetFile))
+        For Each ItemName In aryFiles
+            If My.Computer.FileSystem.FileExists(NewFolder + Path.GetFileName(ItemName)) Or My.Computer.FileSystem.DirectoryExists(NewFolder + Path.GetFileName(ItemName)) Then Continue For
+            If My.Computer.FileSystem.DirectoryExists(ItemName) Then
+                My.Computer.FileSystem.MoveDirectory(ItemName, NewFolder + Path.GetFileName(ItemName))
             Else
-                My.Computer.FileSystem.MoveFile(lpThingName, SinglyStr + Path.GetFileName(lpThingName))
+                My.Computer.FileSystem.MoveFile(ItemName, NewFolder + Path.GetFileName(ItemName))
             End If
         Next
         ' An empty answer, including Cancel, keeps the numbered name.
-        lpThingName = InputBox("Name Folder:", "Smart Folders")
-        If lpThingName <> "" Then
-            If My.Computer.FileSystem.DirectoryExists(TargetParent + lpThingName) Then
+        ItemName = InputBox("Name Folder:", "Smart Folders")
+        If ItemName <> "" Then
+            If My.Computer.FileSystem.DirectoryExists(TargetParent + ItemName) Then
                 ' The user is asked again until the name is free or left empty.
                 Do
-                   lpThingName = InputBox("A folder with the name you entered already exists! Please enter another name:", "Smart Folders")
-                Loop Until (Not My.Computer.FileSystem.DirectoryExists(TargetParent + lpThingName)) Or lpThingName = ""
+                    ItemName = InputBox("A folder with the name you entered already exists! Please enter another name:", "Smart Folders")
+                Loop Until (Not My.Computer.FileSystem.DirectoryExists(TargetParent + ItemName)) Or ItemName = ""
             End If
             ' RenameDirectory takes a bare name, not a path.
-            If lpThingName <> "" Then My.Computer.FileSystem.RenameDirectory(SinglyStr, lpThingName)
+            If ItemName <> "" Then My.Computer.FileSystem.RenameDirectory(NewFolder, ItemName)
         End If
         effect = DragDropEffects.Move
     End Function
