@@ -62,7 +62,6 @@ Imports System.IO.FileAttributes, System.Drawing
     End Function
 
     Public Function Drop(ByVal dataObject As System.Runtime.InteropServices.ComTypes.IDataObject, ByVal keyState As UInteger, ByVal pt As Point, ByRef effect As DragDropEffects) As Integer Implements IDropTarget.Drop
-        Dim idt As System.Runtime.InteropServices.ComTypes.IDataObject = dataObject
         Dim iCount, iLen As Integer
         Dim aryFiles() As String
         Dim medium As STGMEDIUM
@@ -74,24 +73,21 @@ Imports System.IO.FileAttributes, System.Drawing
         fmtetc.cfFormat = 15
         fmtetc.dwAspect = DVASPECT.DVASPECT_CONTENT
         fmtetc.tymed = TYMED.TYMED_HGLOBAL
-        idt.GetData(fmtetc, medium)
+        dataObject.GetData(fmtetc, medium)
         Try
             Dim hDrop As IntPtr = medium.unionmember
-            Dim hDropRef As New HandleRef(Me, hDrop)
             ' An index of -1 asks for the file count instead of a name.
-            iCount = CInt(DragQueryFile(CType(hDropRef, IntPtr), -1, Nothing, 0))
+            iCount = CInt(DragQueryFile(hDrop, -1, Nothing, 0))
             ReDim aryFiles(iCount - 1)
             For i As Integer = 0 To iCount - 1
-                hDropRef = New HandleRef(Me, hDrop)
                 ' A null buffer returns the name length in characters without the terminator, so
                 ' the buffer gets one extra.
-                iLen = CInt(DragQueryFile(CType(hDropRef, IntPtr), i, Nothing, 0))
+                iLen = CInt(DragQueryFile(hDrop, i, Nothing, 0))
                 Dim sb As StringBuilder
                 If iLen > 0 Then
                     sb = New StringBuilder(iLen + 1)
-                    hDropRef = New HandleRef(Me, hDrop)
                     ' If this query fails, the slot stays Nothing.
-                    If DragQueryFile(CType(hDropRef, IntPtr), i, sb, sb.Capacity) > 0 Then
+                    If DragQueryFile(hDrop, i, sb, sb.Capacity) > 0 Then
                         aryFiles(i) = sb.ToString()
                     End If
                 End If
